@@ -175,8 +175,8 @@ Module Module2
             If IsDBNull(myRS.Fields("Ersteller").Value) = False Then
                 ActProjParam.Ersteller = myRS.Fields("Ersteller").Value
             End If
-            If IsDBNull(myRS.Fields("Bauprojektakte_GZ").Value) = False Then
-                ActProjParam.Bauprojektakte_GZ = myRS.Fields("Bauprojektakte_GZ").Value
+            If IsDBNull(myRS.Fields("Abteilung").Value) = False Then
+                ActProjParam.Abteilung = myRS.Fields("Abteilung").Value
             End If
             If IsDBNull(myRS.Fields("Auftragnehmer").Value) = False Then
                 ActProjParam.Auftragnehmer = myRS.Fields("Auftragnehmer").Value
