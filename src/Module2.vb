@@ -600,12 +600,12 @@ ErrorHandler:
         Doxis_Ordner = ""
 
         With MDIParent1
-            .FolderBrowserDialog1.ShowDialog()
+            ' A cancelled dialog creates nothing; its SelectedPath may be empty or an earlier pick.
+            If .FolderBrowserDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         End With
         Allg_Path = MDIParent1.FolderBrowserDialog1.SelectedPath
         Dim dir As New System.IO.DirectoryInfo(Allg_Path)
-        ' Stops unless the folder picked in the dialog exists, so a cancelled dialog creates
-        ' nothing.
+        ' Stops unless the folder picked in the dialog exists.
         If dir.Exists = False Then Exit Sub
         par_txt = "1"
 
