@@ -100,7 +100,7 @@ End Module
 
 ''' <summary>
 ''' While it lives, closes every modal box the code opens and keeps the message texts. A dialog is
-''' handed to the answer given, if any, before it is closed.
+''' handed to the answer given, if any, else cancelled.
 ''' </summary>
 Class ModalCloser
     Implements IDisposable
@@ -120,10 +120,12 @@ Class ModalCloser
             Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             If text IsNot Nothing Then
                 Messages.Add(text.GetValue(f))
+                f.Close()
             ElseIf answer IsNot Nothing Then
                 answer(f)
+            Else
+                f.DialogResult = DialogResult.Cancel
             End If
-            f.Close()
         Next
     End Sub
 
