@@ -43,8 +43,7 @@ Public Class JobTests
     Sub OpenProject_FromMenu_LoadsProjectParameters()
         ActProjParam = Nothing
         Dim db As String = NewProject()
-        MainWindow().OpenFileDialog.FileName = db
-        Using New ModalCloser(AddressOf PressOpen)
+        Using New ModalCloser(Choose(MainWindow().OpenFileDialog, db))
             MainWindow().ProjektOeffnenMenuItem.PerformClick()
         End Using
         Assert.Equal(db, Act_DP_Filename)
@@ -52,13 +51,6 @@ Public Class JobTests
         Assert.Equal("Abt. B", ActProjParam.Abteilung)
         Assert.Equal("GZ-1", ActProjParam.Bauprojektakte_GZ)
         Assert.True(ActProjParam.Dateien_kopieren)
-    End Sub
-
-    Private Sub PressOpen(ByVal dialog As Control)
-        For Each c As Control In dialog.Controls
-            If TypeOf c Is Button AndAlso c.Text = "Open" Then CType(c, Button).PerformClick()
-            PressOpen(c)
-        Next
     End Sub
 
     <Fact>
@@ -102,7 +94,12 @@ Public Class JobTests
         Dim f As frmFileLoad = OpenFileLoad()
         f.Object_CBox.SelectedIndex = 1
         ClickNode(f, "ID,1")
-        DropFiles(f, "a.pdf", "b.pdf")
+        DropFiles(f, "a.pdf")
+        Dim b As String = Path.Combine(Path.GetDirectoryName(db), "b.pdf")
+        File.WriteAllText(b, "b")
+        Using New ModalCloser(Choose(f.AddFilesDialog, b))
+            f.GetFiles_Button.PerformClick()
+        End Using
         Dim ablage As String = Path.Combine(Path.GetDirectoryName(db), "Ablage")
         Assert.True(File.Exists(ablage & "/01_Entwurf/20_Lage_K1/a.pdf"))
         Assert.True(File.Exists(ablage & "/01_Entwurf/20_Lage_K1/b.pdf"))

@@ -64,6 +64,21 @@ Module TestProject
         Return files
     End Function
 
+    ''' <summary>An answer to a file dialog: types the file's name and presses Open, as a user does.</summary>
+    Function Choose(ByVal dialog As FileDialog, ByVal file As String) As Action(Of Form)
+        Return Sub(form)
+                   CType(GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog), ComboBox).Text = file
+                   PressOpen(form)
+               End Sub
+    End Function
+
+    Private Sub PressOpen(ByVal parent As Control)
+        For Each c As Control In parent.Controls
+            If TypeOf c Is Button AndAlso c.Text = "Open" Then CType(c, Button).PerformClick()
+            PressOpen(c)
+        Next
+    End Sub
+
     Sub Execute(ByVal db As String, ByVal sql As String, ParamArray values() As Object)
         Using cn As New SqliteConnection("Data Source=" & db)
             cn.Open()
