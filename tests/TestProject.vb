@@ -53,7 +53,7 @@ Module TestProject
     End Sub
 
     ''' <summary>Makes source files in a folder beside the database and drops them onto the file list.</summary>
-    Function DropFiles(ByVal f As frmFileLoad, ParamArray names() As String) As String()
+    Sub DropFiles(ByVal f As frmFileLoad, ParamArray names() As String)
         Dim source As String = Path.Combine(Path.GetDirectoryName(Act_DP_Filename), "Quelle")
         Directory.CreateDirectory(source)
         Dim files() As String = names.Select(Function(n) Path.Combine(source, n)).ToArray()
@@ -61,8 +61,7 @@ Module TestProject
             IO.File.WriteAllText(file, "Inhalt " & file)
         Next
         Raise(f, "DateiLBox_DragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, files), 0, 0, 0, DragDropEffects.All, DragDropEffects.All))
-        Return files
-    End Function
+    End Sub
 
     ''' <summary>An answer to a file dialog: types the file's name and presses Open, as a user does.</summary>
     Function Choose(ByVal dialog As FileDialog, ByVal file As String) As Action(Of Form)
