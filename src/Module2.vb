@@ -83,7 +83,7 @@ Module Module2
 
 #End Region
 
-    Public Const db_pw As String = "<db-password>"
+    Public ReadOnly db_pw As String = System.Configuration.ConfigurationManager.AppSettings("db_pw")
 
 #Region "funktion"
     Public Function OpenWithLinkedApp(ByVal lOwnerHWND As Integer, ByVal sFile As String, _

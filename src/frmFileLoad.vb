@@ -21,7 +21,7 @@ Friend Class frmFileLoad
       ' back static recordsets even where the code asks for adOpenDynamic.
       db.CursorLocation = ADODB.CursorLocationEnum.adUseClient
       ' Verbindung zur Datenbank herstellen
-      db.Open("PROVIDER=Microsoft.Jet.OLEDB.4.0;Data Source=" & Act_DP_Filename & ";Jet OLEDB:Database Password=<password>;Persist Security Info=False;")
+      db.Open("PROVIDER=Microsoft.Jet.OLEDB.4.0;Data Source=" & Act_DP_Filename & ";Jet OLEDB:Database Password=" & db_pw & ";Persist Security Info=False;")
 
       Call Load_ProjParam_to_Form()
    End Sub

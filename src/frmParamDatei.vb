@@ -20,7 +20,7 @@ Friend Class frmParamDatei
         Dim adcnDradaLioDoku As New ADODB.Connection  'Verbindung zur DB der Datei
         adcnDradaLioDoku = New ADODB.Connection
         adcnDradaLioDoku.CursorLocation = ADODB.CursorLocationEnum.adUseClient
-        adcnDradaLioDoku.Open("PROVIDER=Microsoft.Jet.OLEDB.4.0;" & "Data Source=" & Act_DP_Filename & ";Jet OLEDB:Database Password=<DB_PASSWORD>;Persist Security Info=False;")
+        adcnDradaLioDoku.Open("PROVIDER=Microsoft.Jet.OLEDB.4.0;" & "Data Source=" & Act_DP_Filename & ";Jet OLEDB:Database Password=" & db_pw & ";Persist Security Info=False;")
         Dim adoDATEI As ADODB.Recordset
         ' ID is the key of the edited entry. If no row matches, the loop does not run and every
         ' box keeps its designer default.
@@ -113,7 +113,7 @@ Friend Class frmParamDatei
         Dim adcnDradaLioDoku As New ADODB.Connection  'Verbindung zur DB der Datei
         adcnDradaLioDoku = New ADODB.Connection
         adcnDradaLioDoku.CursorLocation = ADODB.CursorLocationEnum.adUseClient
-        adcnDradaLioDoku.Open("PROVIDER=Microsoft.Jet.OLEDB.4.0;" & "Data Source=" & Act_DP_Filename & ";Jet OLEDB:Database Password=<DB_PASSWORD>;Persist Security Info=False;")
+        adcnDradaLioDoku.Open("PROVIDER=Microsoft.Jet.OLEDB.4.0;" & "Data Source=" & Act_DP_Filename & ";Jet OLEDB:Database Password=" & db_pw & ";Persist Security Info=False;")
         Dim adoDATEI As ADODB.Recordset
         Dim Sql As String = "Select DATEI.* from DATEI " &
                   "where ID=" & Trim(Str(Act_Edit_DateiID))

@@ -23,7 +23,7 @@ Friend Class frmParamProjekt
         ' is asked for below.
         db.CursorLocation = ADODB.CursorLocationEnum.adUseClient
         ' Act_DP_Filename must already name the project database before this form loads.
-        db.Open("PROVIDER=Microsoft.Jet.OLEDB.4.0;Data Source=" & Act_DP_Filename & ";Jet OLEDB:Database Password=<DB_PASSWORD>;Persist Security Info=False;")
+        db.Open("PROVIDER=Microsoft.Jet.OLEDB.4.0;Data Source=" & Act_DP_Filename & ";Jet OLEDB:Database Password=" & db_pw & ";Persist Security Info=False;")
 
 		Load_Data_to_Form()
 		
