@@ -565,13 +565,19 @@ Kopie_Zeile_2_Dat:
         OBJpar_cn.Close()
         OBJpar_cn = Nothing
 ' This is reached both after normal completion and through On Error. Either way both output files
-' are closed, the end message shown and the status bar reset.
+' are closed, the end message or the error shown and the status bar reset.
 ErrorHandler:
+        If Not OBJpar_rs Is Nothing Then OBJpar_rs.Close()
+        If Not OBJpar_cn Is Nothing Then OBJpar_cn.Close()
         Dim Tfile() As Integer = {fpos}
         FileClose(Tfile) ' close the file.
         Dim Tfile_e() As Integer = {fepos}
         FileClose(Tfile_e) ' close the file.
-        MsgBox("CSV-Export beendet !")
+        If Err.Number <> 0 Then
+            MsgBox("CSV-Export abgebrochen: " & Err.Description)
+        Else
+            MsgBox("CSV-Export beendet !")
+        End If
         With MDIParent1
             .ToolStripProgressBar1.Value = 0
             .ToolStripStatusLabel.Text = "Status"

@@ -219,6 +219,12 @@ Public Class JobTests
         Assert.Empty(File.ReadAllLines(export & "DT_Projekt.err"))
         Assert.Equal("Status", MainWindow().ToolStripStatusLabel.Text)
         Assert.Equal(1, MainWindow().ToolStripProgressBar1.Maximum)
+        ' An error in the loop, here a column missing from DATEI, is reported instead of the end.
+        Execute(db, "ALTER TABLE DATEI DROP COLUMN Strecke_DoxisID")
+        Using closer As New ModalCloser()
+            Doxis_CSV_Export()
+            Assert.StartsWith("CSV-Export abgebrochen: ", Assert.Single(closer.Messages))
+        End Using
     End Sub
 
     <Fact>
