@@ -679,9 +679,9 @@ ErrorHandler:
                 RS_kat = New ADODB.Recordset
                 RS_kat.Open(kat_cmd, , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
                 With RS_kat
-                    ' A null Ordner keeps the folder from the previous BAUM row, because
-                    ' Doxis_Ordner is not reset inside the loop.
-                    If IsDBNull(.Fields("Ordner").Value) = False Then
+                    ' A missing category row or a null Ordner keeps the folder from the previous
+                    ' BAUM row, because Doxis_Ordner is not reset inside the loop.
+                    If .EOF = False AndAlso IsDBNull(.Fields("Ordner").Value) = False Then
                         Doxis_Ordner = .Fields("Ordner").Value
                     End If
                 End With

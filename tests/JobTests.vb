@@ -232,6 +232,8 @@ Public Class JobTests
         OpenProject()
         Dim target As String = Path.Combine(Path.GetDirectoryName(Act_DP_Filename), "Ziel")
         Directory.CreateDirectory(target)
+        ' A tree row whose category has no DOXIS_Kategorisierung row stops nothing.
+        Execute(Act_DP_Filename, "INSERT INTO BAUM (ID, Profil_ID, Node, Ordner) VALUES (5, '3|01|XX', '1', '\Ohne\')")
         MainWindow().FolderBrowserDialog1.SelectedPath = target
         Using closer As New ModalCloser(Sub(dialog) dialog.DialogResult = DialogResult.OK)
             MainWindow().AblageordnerErstellenMenuItem.PerformClick()
