@@ -313,8 +313,9 @@ Module Module2
                 ' CSV.
                 If IsDBNull(myRS.Fields("Pfad").Value) = False And IsDBNull(myRS.Fields("Name").Value) = False Then
 
-                    ' Pfad is relative to the project's Ablageordner and must start with "\".
-                    quell_path = ActProjParam.Ablageordner & myRS.Fields("Pfad").Value
+                    ' With copying on, Pfad is relative to the project's Ablageordner and must start
+                    ' with "\"; with copying off it holds the source folder.
+                    quell_path = IIf(ActProjParam.Dateien_kopieren, ActProjParam.Ablageordner, "") & myRS.Fields("Pfad").Value
                     quell_file = myRS.Fields("Name").Value
 
                     If Dir(quell_path & "\" & quell_file, vbNormal) <> "" Then

@@ -730,7 +730,8 @@ L0:
                ' Each selected file is opened in turn. The list index follows the same rule as in
                ' DelFiles_Button_Click.
                If DateiLBox.GetSelected(i) = True Then
-                  sDateiPath = ActProjParam.Ablageordner & .Fields("Pfad").Value & "\" & .Fields("Name").Value
+                  ' Without copying, Pfad holds the source folder itself, as Save_Datei_To_DB writes it.
+                  sDateiPath = IIf(ActProjParam.Dateien_kopieren, ActProjParam.Ablageordner, "") & .Fields("Pfad").Value & "\" & .Fields("Name").Value
                   Call OpenWithLinkedApp(0, sDateiPath, "open")
                   j = j + 1
                End If

@@ -135,12 +135,7 @@ Public Class JobTests
     <Fact>
     Sub ViewFiles_OpensEachSelectedFileWithLinkedApp()
         Dim db As String = OpenProject()
-        Dim bin As String = Path.Combine(Path.GetDirectoryName(db), "bin")
-        Dim record As String = Path.Combine(bin, "opened.txt")
-        Directory.CreateDirectory(bin)
-        File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> " & record & vbLf)
-        Process.Start("chmod", "+x " & Path.Combine(bin, "xdg-open")).WaitForExit()
-        Environment.SetEnvironmentVariable("PATH", bin & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Dim record As String = RecordOpenedFiles()
         Dim f As frmFileLoad = OpenFileLoad()
         ClickNode(f, "ID,1,1")
         DropFiles(f, "a.pdf", "b.pdf", "c.pdf")
@@ -148,12 +143,8 @@ Public Class JobTests
         f.DateiLBox.SetSelected(0, True)
         f.DateiLBox.SetSelected(2, True)
         f.ViewFiles_Button.PerformClick()
-        Dim deadline As Date = Now.AddSeconds(10)
-        While (Not File.Exists(record) OrElse File.ReadAllLines(record).Length < 2) And Now < deadline
-            Threading.Thread.Sleep(50)
-        End While
         Dim folder As String = Path.GetDirectoryName(db) & "/Ablage/01_Entwurf/10_Plaene/11_Lage$//"
-        Assert.Equal({folder & "a.pdf", folder & "c.pdf"}, File.ReadAllLines(record).OrderBy(Function(l) l))
+        Assert.Equal({folder & "a.pdf", folder & "c.pdf"}, OpenedFiles(record, 2))
         f.Close()
     End Sub
 

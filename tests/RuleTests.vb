@@ -72,6 +72,25 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Sub CopyingOff_ViewAndExportTakeTheFileFromItsSourceFolder()
+        Dim db As String = OpenProject()
+        ActProjParam.Dateien_kopieren = False
+        Dim record As String = RecordOpenedFiles()
+        Dim f As frmFileLoad = OpenFileLoad()
+        ClickNode(f, "ID,1,1")
+        DropFiles(f, "a.pdf")
+        f.DateiLBox.SetSelected(0, True)
+        f.ViewFiles_Button.PerformClick()
+        f.Close()
+        Assert.Equal({Path.GetDirectoryName(db) & "/Quelle/a.pdf"}, OpenedFiles(record, 1))
+        Using closer As New ModalCloser()
+            Doxis_CSV_Export()
+            Assert.Equal({"CSV-Export beendet !"}, closer.Messages)
+        End Using
+        Assert.True(File.Exists(ActProjParam.Ablageordner & "/999_CSV_Export/a.pdf"))
+    End Sub
+
+    <Fact>
     Sub StorageFolders_CancelledDialogMakesNothing()
         OpenProject()
         Dim target As String = Path.GetDirectoryName(Act_DP_Filename)

@@ -63,6 +63,26 @@ Module TestProject
         Raise(f, "DateiLBox_DragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, files), 0, 0, 0, DragDropEffects.All, DragDropEffects.All))
     End Sub
 
+    ''' <summary>Puts an xdg-open first on PATH that notes each file it is given; returns that list's file.</summary>
+    Function RecordOpenedFiles() As String
+        Dim bin As String = Path.Combine(Path.GetDirectoryName(Act_DP_Filename), "bin")
+        Dim record As String = Path.Combine(bin, "opened.txt")
+        Directory.CreateDirectory(bin)
+        File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> " & record & vbLf)
+        Process.Start("chmod", "+x " & Path.Combine(bin, "xdg-open")).WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", bin & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Return record
+    End Function
+
+    ''' <summary>The files xdg-open was given, sorted, once there are as many as expected (10 s at most).</summary>
+    Function OpenedFiles(ByVal record As String, ByVal count As Integer) As IEnumerable(Of String)
+        Dim deadline As Date = Now.AddSeconds(10)
+        While (Not File.Exists(record) OrElse File.ReadAllLines(record).Length < count) And Now < deadline
+            Threading.Thread.Sleep(50)
+        End While
+        Return File.ReadAllLines(record).OrderBy(Function(l) l)
+    End Function
+
     ''' <summary>An answer to a file dialog: types the file's name and presses Open, as a user does.</summary>
     Function Choose(ByVal dialog As FileDialog, ByVal file As String) As Action(Of Form)
         Return Sub(form)
