@@ -623,10 +623,18 @@ Friend Class frmFileLoad
             ActNodeParam.Objekttyp_Detail = .Fields("Objekttyp_Detail").Value
          End If
 
-         ' aktiv and fuellbar are read without a null check. A null there raises an error, and the
-         ' jump to L0 skips the remaining fields and the labels.
-         ActNodeParam.aktiv = .Fields("aktiv").Value
-         ActNodeParam.fuellbar = .Fields("fuellbar").Value
+         If IsDBNull(.Fields("aktiv").Value) Then
+            ActNodeParam.aktiv = False
+         Else
+            ActNodeParam.aktiv = .Fields("aktiv").Value
+         End If
+
+         If IsDBNull(.Fields("fuellbar").Value) Then
+            ActNodeParam.fuellbar = False
+         Else
+            ActNodeParam.fuellbar = .Fields("fuellbar").Value
+         End If
+
          If IsDBNull(.Fields("Ordner").Value) Then
             ActNodeParam.Ordner = ""
          Else
@@ -648,6 +656,7 @@ Friend Class frmFileLoad
       ObjInfoLabel.Text = ActNodeParam.Objekttyp_Name & " | " & ActNodeParam.Objekttyp_Detail
 
 L0:
+      If Not rs_Doc Is Nothing Then rs_Doc.Close()
    End Sub
 	
 	''' <summary>

@@ -58,6 +58,7 @@ Friend Class frmParamDatei
         Loop
         adoDATEI.Close()
         adoDATEI = Nothing
+        adcnDradaLioDoku.Close()
         'Eingabefelder sperren
         Name_TBox.Enabled = False
         Pfad_TBox.Enabled = False
@@ -144,6 +145,7 @@ Friend Class frmParamDatei
         Loop
         adoDATEI.Close()
         adoDATEI = Nothing
+        adcnDradaLioDoku.Close()
         Exit Sub
 
 LocalErr:
