@@ -1026,13 +1026,19 @@ L0:
 
       If rs_Baum.EOF Then
          ActDoxisParam.Category_ID = ""
+         ActDoxisParam.Dokumentart_ID = ""
+         ActDoxisParam.Dokumentenklasse = ""
       Else
          rs_Baum.MoveFirst()
          Do While Not rs_Baum.EOF
             With rs_Baum
                ActDoxisParam.Category_ID = .Fields("Category_ID").Value
                ActDoxisParam.Dokumentart_ID = .Fields("Dokumentart_ID").Value
-               ActDoxisParam.Dokumentenklasse = .Fields("Dokumentenklasse").Value
+               If IsDBNull(.Fields("Dokumentenklasse").Value) Then
+                  ActDoxisParam.Dokumentenklasse = ""
+               Else
+                  ActDoxisParam.Dokumentenklasse = .Fields("Dokumentenklasse").Value
+               End If
 					End With
 				rs_Baum.MoveNext()
 			Loop 

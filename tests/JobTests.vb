@@ -106,6 +106,12 @@ Public Class JobTests
         Assert.Equal({"a.pdf", "b.pdf"}, f.DateiLBox.Items.Cast(Of String)())
         Dim row() As Object = Rows(db, "SELECT ID, Baum_Key, Pfad, Kategorisierung_DoxisID, Dokumentart_DoxisID, Objekt_DoxisID, Objekttyp_DoxisID, Strecke_DoxisID, Dokumentenklasse FROM DATEI ORDER BY ID")(1)
         Assert.Equal({CObj(2L), "1|01|TU|02|1", "\01_Entwurf\20_Lage_K1\", "CAT-11", "DA-1", "OBJ-2", "OT-2", "S-2", "Planunterlage"}, row)
+        ' A Dokumentart row without Dokumentenklasse serves too.
+        f.Kategorie_CBox.SelectedIndex = 1
+        ClickNode(f, "ID,1")
+        DropFiles(f, "c.pdf")
+        Assert.True(File.Exists(ablage & "/07_BestDoku/Buch_K1/c.pdf"))
+        Assert.Equal({"CAT-21", "DA-2", ""}, Rows(db, "SELECT Kategorisierung_DoxisID, Dokumentart_DoxisID, Dokumentenklasse FROM DATEI WHERE Name='c.pdf'")(0))
         f.Close()
     End Sub
 

@@ -3,7 +3,7 @@ Imports System.IO
 ''' <summary>The rules, branches and error paths the jobs rest on.</summary>
 Public Class RuleTests
     <Fact>
-    Sub AddFiles_RefusedWithoutNode_ForDashDocumentType_AndForListedName()
+    Sub AddFiles_RefusedWithoutNode_ForDashDocumentType_AndForListedName_UnknownTypeGetsNoIds()
         Dim db As String = OpenProject()
         Dim f As frmFileLoad = OpenFileLoad()
         Using closer As New ModalCloser()
@@ -18,6 +18,11 @@ Public Class RuleTests
                           "Dateienablage in diesem Ordner nicht zulässig !", "Datei: A.PDF schon eingetragen !"}, closer.Messages)
         End Using
         Assert.Single(Rows(db, "SELECT * FROM DATEI"))
+        ' A Dokumentart that DOXIS_Dokumentart lacks gets empty IDs, not those of the node before.
+        Execute(db, "UPDATE BAUM SET Dokumentart='Skizze' WHERE ID=1")
+        ClickNode(f, "ID,1")
+        DropFiles(f, "b.pdf")
+        Assert.Equal({"", ""}, Rows(db, "SELECT Dokumentart_DoxisID, Dokumentenklasse FROM DATEI WHERE Name='b.pdf'")(0))
         f.Close()
     End Sub
 
