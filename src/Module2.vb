@@ -128,8 +128,7 @@ Module Module2
                 ' Used when the first line has no CSV_EXPORT_PATH key.
                 MassDokImport_Path = "C:\Users\UserA\Documents\Projektablage\95_DokuDoxis"
             End If
-            Dim Tfile() As Integer = {fpos}
-            FileClose(Tfile) ' close the file.
+            FileClose(fpos) ' close the file.
         Else
             MsgBox("CSV-Zielverzeichnis: " & vbCr & par_pfad & vbCr & " existiert nicht !")
         End If
@@ -570,10 +569,8 @@ Kopie_Zeile_2_Dat:
 ErrorHandler:
         If Not OBJpar_rs Is Nothing Then OBJpar_rs.Close()
         If Not OBJpar_cn Is Nothing Then OBJpar_cn.Close()
-        Dim Tfile() As Integer = {fpos}
-        FileClose(Tfile) ' close the file.
-        Dim Tfile_e() As Integer = {fepos}
-        FileClose(Tfile_e) ' close the file.
+        FileClose(fpos) ' close the file.
+        FileClose(fepos) ' close the file.
         If Err.Number <> 0 Then
             MsgBox("CSV-Export abgebrochen: " & Err.Description)
         Else
