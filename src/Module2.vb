@@ -106,7 +106,6 @@ Module Module2
     Public Sub Load_Appl_Param()
 
         Dim par_pfad As String
-        Dim akt_pfad As String
         Dim feld As String
         Dim daten As String
         Dim fpos As Int16
@@ -241,21 +240,14 @@ Module Module2
         Dim OBJpar_rs As ADODB.Recordset
         Dim OBJpar_cn As ADODB.Connection
         '*****************************************
-        Dim oConnection As ADODB.Connection
-        ' ** opened Connection
-        Dim oStatement As String
-        Dim Field As ADODB.Field
-        Dim perm_txt As String
         Dim line_txt As String
         Dim quell_path As String
         Dim quell_file As String
         Dim csv_file As String
         Dim error_file As String
-        Dim filenamen As String
         Dim fpos As Int16
         Dim fepos As Int16
         Dim rs_akt_pos As Long
-        Dim kopie_voll_pfad As String
         Dim fld_count As Integer
         Dim exist_flag As Boolean
 
@@ -589,12 +581,9 @@ ErrorHandler:
         Dim Allg_Path As String
         Dim Doxis_Path As String
         Dim Doxis_Ordner As String
-        Dim pfad_sqlS As String
-        Dim RS_obj_param As ADODB.Recordset
         Dim OBJpar_cn As ADODB.Connection
         Dim pfad_param_sqlS As String
         Dim RS_pfad_param As ADODB.Recordset
-        Dim par_txt As String
         '-------
         Dim doxis_path_sqlS As String
         Dim RS_doxis_path As ADODB.Recordset
@@ -611,7 +600,6 @@ ErrorHandler:
         Dim dir As New System.IO.DirectoryInfo(Allg_Path)
         ' Stops unless the folder picked in the dialog exists.
         If dir.Exists = False Then Exit Sub
-        par_txt = "1"
 
         '*** OBJ_PARAM ****
         OBJpar_cn = New ADODB.Connection
@@ -751,7 +739,6 @@ ErrorHandler:
         'T_txt:     Pfad &   Dateiname\200_Verfahrenstechnik\250_Planung_Bau\01_Grundlagen\var101_var102.dwg
         'return:    Registername:     Verfahrenstechnik|Planung_Bau
         Dim Loc_retval As String
-        Dim ret_txt As String
         Dim tarr() As String
         Dim t_loop As Integer
 

@@ -27,16 +27,12 @@ Friend Class frmFileLoad
    End Sub
 
    Private Sub frmFileLoad_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-      Dim Cancel As Boolean = eventArgs.Cancel
-      Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
-
       ' Settings are written back while the connection is still open, since Save_ProjParam needs
       ' it.
       Call Save_ProjParam()
 
       db.Close()
       db = Nothing
-      eventArgs.Cancel = Cancel
    End Sub
 
 
@@ -45,7 +41,7 @@ Friend Class frmFileLoad
       Dim i As Integer
       Dim rs_Baum As ADODB.Recordset
       Dim RsString As String
-      Dim sTemp, Temp, sPath, sFile As String
+      Dim sTemp, sPath, sFile As String
 
       rs_Baum = New ADODB.Recordset
 
@@ -108,7 +104,7 @@ Friend Class frmFileLoad
       Dim j, i As Integer
       Dim rs_Baum As ADODB.Recordset
       Dim RsString As String
-      Dim sTemp, Temp, TempKey As String
+      Dim sTemp, TempKey As String
 
       If Len(Trim(Str(ActProjParam.ActParamSubKatID))) = 1 Then
          sTemp = "0" & CStr(ActProjParam.ActParamSubKatID)
@@ -248,7 +244,7 @@ Friend Class frmFileLoad
 
       Dim rs_Doc As ADODB.Recordset
       Dim RsString As String
-      Dim sTemp, Temp As String
+      Dim sTemp As String
 
       If Len(Trim(Str(ActProjParam.ActParamSubKatID))) = 1 Then
          sTemp = "0" & CStr(ActProjParam.ActParamSubKatID)
@@ -562,7 +558,7 @@ Friend Class frmFileLoad
 
       Dim rs_Doc As ADODB.Recordset
       Dim RsString As String
-      Dim sTemp, Temp As String
+      Dim sTemp As String
 
       If Len(Trim(Str(ActProjParam.ActParamSubKatID))) = 1 Then
          sTemp = "0" & CStr(ActProjParam.ActParamSubKatID)
@@ -667,8 +663,6 @@ L0:
 		Dim rs_Sub As ADODB.Recordset
 		Dim RsString, sTemp As String
 		
-		Dim KatIndex, Temp As Short
-		
 		RsString = "Select DOXIS_Kategorisierung.* From DOXIS_Kategorisierung " & "Where Hauptkategorie='" & Replace(ActProjParam.ActParamKatName, "'", "''") & "' " & "Order by ID"
 		
 		rs_Sub = New ADODB.Recordset
@@ -676,7 +670,6 @@ L0:
 		rs_Sub.Open(RsString, db, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic) 'adLockOptimistic
 		
       Kategorieart_CBox.Items.Clear()
-		KatIndex = 1
 		Do While Not rs_Sub.EOF
 			With rs_Sub
 				sTemp = ""
@@ -694,7 +687,6 @@ L0:
 				Kategorieart_CBox.Items.Add(sTemp)
 				
 			End With
-			KatIndex = KatIndex + 1
 			rs_Sub.MoveNext()
 		Loop 
 		
@@ -713,9 +705,9 @@ L0:
 
    Private Sub ViewFiles_Button_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ViewFiles_Button.Click
 
-      Dim i, j As Integer
+      Dim i As Integer
       Dim rs_Baum As ADODB.Recordset
-      Dim RsString, Temp, sDateiPath, sTemp, TempKey As String
+      Dim RsString, sDateiPath, sTemp, TempKey As String
 
       If Len(Trim(Str(ActProjParam.ActParamSubKatID))) = 1 Then
          sTemp = "0" & CStr(ActProjParam.ActParamSubKatID)
@@ -733,7 +725,6 @@ L0:
       If Not rs_Baum.EOF Then
             rs_Baum.MoveFirst()
          i = 0
-         j = 1
          Do While Not rs_Baum.EOF
             With rs_Baum
                ' Each selected file is opened in turn. The list index follows the same rule as in
@@ -742,7 +733,6 @@ L0:
                   ' Without copying, Pfad holds the source folder itself, as Save_Datei_To_DB writes it.
                   sDateiPath = IIf(ActProjParam.Dateien_kopieren, ActProjParam.Ablageordner, "") & .Fields("Pfad").Value & "\" & .Fields("Name").Value
                   Call OpenWithLinkedApp(0, sDateiPath, "open")
-                  j = j + 1
                End If
                i = i + 1
             End With
@@ -756,7 +746,7 @@ L0:
 	Public Sub Load_ObjParam_to_Form()
 		
 		Dim rs_Baum As ADODB.Recordset
-		Dim RsString, sText, Temp As String
+		Dim RsString, sText As String
 		
 		RsString = "Select OBJ_PARAM.* From OBJ_PARAM Order by ID"
 		
@@ -1329,7 +1319,7 @@ L0:
          Dim i As Integer
          Dim rs_Baum As ADODB.Recordset
          Dim RsString As String
-         Dim sTemp, Temp, TempKey As String
+         Dim sTemp, TempKey As String
 
          If Len(Trim(Str(ActProjParam.ActParamSubKatID))) = 1 Then
             sTemp = "0" & CStr(ActProjParam.ActParamSubKatID)

@@ -81,7 +81,6 @@ Friend Class frmParamDatei
 
     Private Sub frmParamDatei_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Dim KeyCode As Short = eventArgs.KeyCode
-        Dim Shift As Short = eventArgs.KeyData \ &H10000
         ' Escape closes the form only while neither edit flag is set.
         If mbEditFlag Or mbAddNewFlag Then
             Exit Sub

@@ -80,9 +80,6 @@ Friend Class frmParamProjekt
 
 	Private Sub frmParamProjekt_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
 		Dim KeyCode As Short = eventArgs.KeyCode
-		' Modifier bits sit above the low 16 key bits, so this gives 1 for Shift, 2 for Control
-		' and 4 for Alt (Keys.Shift = &H10000).
-		Dim Shift As Short = eventArgs.KeyData \ &H10000
 		If mbEditFlag Or mbAddNewFlag Then Return
 		
 		Select Case KeyCode
