@@ -580,7 +580,7 @@ Friend Class frmFileLoad
 
       ' When no BAUM row matches, MoveFirst raises an error and the jump skips the rest. The
       ' earlier node fields and labels stay in place, while Node already holds the new value.
-      On Error GoTo L0
+      On Error GoTo LocalErr
       rs_Doc.MoveFirst()
       With rs_Doc
          If IsDBNull(.Fields("Anzeige").Value) Then
@@ -651,7 +651,7 @@ Friend Class frmFileLoad
 
       ObjInfoLabel.Text = ActNodeParam.Objekttyp_Name & " | " & ActNodeParam.Objekttyp_Detail
 
-L0:
+LocalErr:
       If Not rs_Doc Is Nothing Then rs_Doc.Close()
    End Sub
 	

@@ -97,8 +97,8 @@ Friend Class frmParamProjekt
 	End Sub
 	
 	Private Sub cmdUpdate_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdUpdate.Click
-        ' Any error jumps to L0, and its description is shown in a message box.
-        On Error GoTo L0
+        ' Any error jumps to LocalErr, and its description is shown in a message box.
+        On Error GoTo LocalErr
 
         Dim Tabelle As ADODB.Recordset
         Dim SQL As String
@@ -148,7 +148,7 @@ Friend Class frmParamProjekt
 
         Tabelle = Nothing
         Exit Sub
-L0:
+LocalErr:
         MsgBox(Err.Description)
 
 	End Sub
