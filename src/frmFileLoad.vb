@@ -498,11 +498,10 @@ Friend Class frmFileLoad
 
       Dim rs_Baum As ADODB.Recordset
       Dim Baum As ProfileTreeNode
-      Dim BaumTreeNode, BaumTreeNodeParent As System.Windows.Forms.TreeNode
       Dim RsString As String
       Dim sTemp, Temp As String
       Dim xTemp() As String
-      Dim xTempGrandParent, xTempParent As String
+      Dim ParentKey, NodeKey As String
 
       If Len(Trim(Str(ActProjParam.ActParamSubKatID))) = 1 Then
          sTemp = "0" & CStr(ActProjParam.ActParamSubKatID)
@@ -531,28 +530,26 @@ Friend Class frmFileLoad
          ' and are left out.
          Select Case UBound(xTemp)
             Case 0
-               xTempParent = "ID," & (xTemp(0))
-               BaumTreeNode = TreeView1.Nodes.Add(xTempParent, Baum.Anzeige, 3)
+               NodeKey = "ID," & (xTemp(0))
+               TreeView1.Nodes.Add(NodeKey, Baum.Anzeige, 3)
             Case 1
-               xTempGrandParent = "ID," & (xTemp(0))
-               xTempParent = "ID," & (xTemp(0)) & "," & xTemp(1)
-               BaumTreeNode = TreeView1.Nodes.Find(xTempGrandParent, True)(0).Nodes.Add(xTempParent, Baum.Anzeige, 3)
+               ParentKey = "ID," & (xTemp(0))
+               NodeKey = "ID," & (xTemp(0)) & "," & xTemp(1)
+               TreeView1.Nodes.Find(ParentKey, True)(0).Nodes.Add(NodeKey, Baum.Anzeige, 3)
             Case 2
-               xTempGrandParent = "ID," & (xTemp(0)) & "," & xTemp(1)
-               xTempParent = "ID," & (xTemp(0)) & "," & xTemp(1) & "," & xTemp(2)
-               BaumTreeNode = TreeView1.Nodes.Find(xTempGrandParent, True)(0).Nodes.Add(xTempParent, Baum.Anzeige, 3)
+               ParentKey = "ID," & (xTemp(0)) & "," & xTemp(1)
+               NodeKey = "ID," & (xTemp(0)) & "," & xTemp(1) & "," & xTemp(2)
+               TreeView1.Nodes.Find(ParentKey, True)(0).Nodes.Add(NodeKey, Baum.Anzeige, 3)
             Case 3
-               xTempGrandParent = "ID," & (xTemp(0)) & "," & xTemp(1) & "," & xTemp(2)
-               xTempParent = "ID," & (xTemp(0)) & "," & xTemp(1) & "," & xTemp(2) & "," & xTemp(3)
-               BaumTreeNode = TreeView1.Nodes.Find(xTempGrandParent, True)(0).Nodes.Add(xTempParent, Baum.Anzeige, 3)
+               ParentKey = "ID," & (xTemp(0)) & "," & xTemp(1) & "," & xTemp(2)
+               NodeKey = "ID," & (xTemp(0)) & "," & xTemp(1) & "," & xTemp(2) & "," & xTemp(3)
+               TreeView1.Nodes.Find(ParentKey, True)(0).Nodes.Add(NodeKey, Baum.Anzeige, 3)
          End Select
 
          rs_Baum.MoveNext()
       Loop
       rs_Baum.Close()
       rs_Baum = Nothing
-      BaumTreeNode = Nothing
-      BaumTreeNodeParent = Nothing
    End Sub
    Public Sub Load_NodeData_fromDB(ByRef sKeyNode As String)
 
