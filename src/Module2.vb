@@ -779,9 +779,7 @@ ErrorHandler:
     ''' <remarks></remarks>
     Public Function get_path(ByRef T_txt As String) As String
         Dim info As System.IO.FileInfo = New System.IO.FileInfo(T_txt)
-        Dim path_txt As String
-        path_txt = info.DirectoryName
-        get_path = path_txt
+        get_path = info.DirectoryName
     End Function
     ''' <summary>
     ''' Extrahieren des Dateinamens ohne Ext aus T_txt (File &amp; Pfad)

@@ -18,7 +18,6 @@ Friend Class frmParamDatei
     ''' </summary>
     Private Sub frmParamDatei_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Dim adcnDradaLioDoku As New ADODB.Connection  'Verbindung zur DB der Datei
-        adcnDradaLioDoku = New ADODB.Connection
         adcnDradaLioDoku.CursorLocation = ADODB.CursorLocationEnum.adUseClient
         adcnDradaLioDoku.Open("PROVIDER=Microsoft.Jet.OLEDB.4.0;" & "Data Source=" & Act_DP_Filename & ";Jet OLEDB:Database Password=" & db_pw & ";Persist Security Info=False;")
         Dim adoDATEI As ADODB.Recordset
@@ -111,7 +110,6 @@ Friend Class frmParamDatei
         On Error GoTo LocalErr
 
         Dim adcnDradaLioDoku As New ADODB.Connection  'Verbindung zur DB der Datei
-        adcnDradaLioDoku = New ADODB.Connection
         adcnDradaLioDoku.CursorLocation = ADODB.CursorLocationEnum.adUseClient
         adcnDradaLioDoku.Open("PROVIDER=Microsoft.Jet.OLEDB.4.0;" & "Data Source=" & Act_DP_Filename & ";Jet OLEDB:Database Password=" & db_pw & ";Persist Security Info=False;")
         Dim adoDATEI As ADODB.Recordset
