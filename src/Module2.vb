@@ -156,54 +156,51 @@ Module Module2
 
         OBJpar_rs = New ADODB.Recordset
         OBJpar_rs.Open(OBJpar_sqlS, OBJpar_cn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
-        Dim myRS As Recordset
 
         Do While OBJpar_rs.EOF = False
-            myRS = OBJpar_rs
             ' Null columns leave the previous value in the global ActProjParam untouched.
-            If IsDBNull(myRS.Fields("Bezeichnung").Value) = False Then
-                ActProjParam.Bezeichnung = myRS.Fields("Bezeichnung").Value
+            If IsDBNull(OBJpar_rs.Fields("Bezeichnung").Value) = False Then
+                ActProjParam.Bezeichnung = OBJpar_rs.Fields("Bezeichnung").Value
             End If
-            If IsDBNull(myRS.Fields("PSP").Value) = False Then
-                ActProjParam.PSP = myRS.Fields("PSP").Value
+            If IsDBNull(OBJpar_rs.Fields("PSP").Value) = False Then
+                ActProjParam.PSP = OBJpar_rs.Fields("PSP").Value
             End If
-            If IsDBNull(myRS.Fields("Bauprojektakte_GZ").Value) = False Then
-                ActProjParam.Bauprojektakte_GZ = myRS.Fields("Bauprojektakte_GZ").Value
+            If IsDBNull(OBJpar_rs.Fields("Bauprojektakte_GZ").Value) = False Then
+                ActProjParam.Bauprojektakte_GZ = OBJpar_rs.Fields("Bauprojektakte_GZ").Value
             End If
-            If IsDBNull(myRS.Fields("Ersteller").Value) = False Then
-                ActProjParam.Ersteller = myRS.Fields("Ersteller").Value
+            If IsDBNull(OBJpar_rs.Fields("Ersteller").Value) = False Then
+                ActProjParam.Ersteller = OBJpar_rs.Fields("Ersteller").Value
             End If
-            If IsDBNull(myRS.Fields("Abteilung").Value) = False Then
-                ActProjParam.Abteilung = myRS.Fields("Abteilung").Value
+            If IsDBNull(OBJpar_rs.Fields("Abteilung").Value) = False Then
+                ActProjParam.Abteilung = OBJpar_rs.Fields("Abteilung").Value
             End If
-            If IsDBNull(myRS.Fields("Auftragnehmer").Value) = False Then
-                ActProjParam.Auftragnehmer = myRS.Fields("Auftragnehmer").Value
+            If IsDBNull(OBJpar_rs.Fields("Auftragnehmer").Value) = False Then
+                ActProjParam.Auftragnehmer = OBJpar_rs.Fields("Auftragnehmer").Value
             End If
-            If IsDBNull(myRS.Fields("Gewerk").Value) = False Then
-                ActProjParam.Gewerk = myRS.Fields("Gewerk").Value
+            If IsDBNull(OBJpar_rs.Fields("Gewerk").Value) = False Then
+                ActProjParam.Gewerk = OBJpar_rs.Fields("Gewerk").Value
             End If
-            If IsDBNull(myRS.Fields("Activ_OBJ_ID").Value) = False Then
-                ActProjParam.ActParamObjID = myRS.Fields("Activ_OBJ_ID").Value
+            If IsDBNull(OBJpar_rs.Fields("Activ_OBJ_ID").Value) = False Then
+                ActProjParam.ActParamObjID = OBJpar_rs.Fields("Activ_OBJ_ID").Value
             End If
-            If IsDBNull(myRS.Fields("Activ_KAT_ID").Value) = False Then
-                ActProjParam.ActParamKatID = myRS.Fields("Activ_KAT_ID").Value
+            If IsDBNull(OBJpar_rs.Fields("Activ_KAT_ID").Value) = False Then
+                ActProjParam.ActParamKatID = OBJpar_rs.Fields("Activ_KAT_ID").Value
             End If
-            If IsDBNull(myRS.Fields("Activ_KAT_Name").Value) = False Then
-                ActProjParam.ActParamKatName = myRS.Fields("Activ_KAT_Name").Value
+            If IsDBNull(OBJpar_rs.Fields("Activ_KAT_Name").Value) = False Then
+                ActProjParam.ActParamKatName = OBJpar_rs.Fields("Activ_KAT_Name").Value
             End If
-            If IsDBNull(myRS.Fields("Activ_SUBKAT_ID").Value) = False Then
-                ActProjParam.ActParamSubKatID = myRS.Fields("Activ_SUBKAT_ID").Value
+            If IsDBNull(OBJpar_rs.Fields("Activ_SUBKAT_ID").Value) = False Then
+                ActProjParam.ActParamSubKatID = OBJpar_rs.Fields("Activ_SUBKAT_ID").Value
             End If
-            If IsDBNull(myRS.Fields("Activ_SUBKAT_Name").Value) = False Then
-                ActProjParam.ActParamSubKatName = myRS.Fields("Activ_SUBKAT_Name").Value
+            If IsDBNull(OBJpar_rs.Fields("Activ_SUBKAT_Name").Value) = False Then
+                ActProjParam.ActParamSubKatName = OBJpar_rs.Fields("Activ_SUBKAT_Name").Value
             End If
-            If IsDBNull(myRS.Fields("Ablageordner").Value) = False Then
-                ActProjParam.Ablageordner = myRS.Fields("Ablageordner").Value
+            If IsDBNull(OBJpar_rs.Fields("Ablageordner").Value) = False Then
+                ActProjParam.Ablageordner = OBJpar_rs.Fields("Ablageordner").Value
             End If
-            If IsDBNull(myRS.Fields("Dateien_kopieren").Value) = False Then
-                ActProjParam.Dateien_kopieren = myRS.Fields("Dateien_kopieren").Value
+            If IsDBNull(OBJpar_rs.Fields("Dateien_kopieren").Value) = False Then
+                ActProjParam.Dateien_kopieren = OBJpar_rs.Fields("Dateien_kopieren").Value
             End If
-            myRS = Nothing
             OBJpar_rs.MoveNext()
         Loop
         OBJpar_rs.Close()
@@ -236,7 +233,6 @@ Module Module2
     ''' <remarks></remarks>
     Public Sub Doxis_CSV_Export()
         Dim OBJpar_sqlS As String
-        Dim myRS As Recordset
         Dim OBJpar_rs As ADODB.Recordset
         Dim OBJpar_cn As ADODB.Connection
         '*****************************************
@@ -299,15 +295,14 @@ Module Module2
             rs_akt_pos = 1
             Do While Not OBJpar_rs.EOF
 
-                myRS = OBJpar_rs
                 ' Rows with a null Pfad or Name skip the file check but are still written to the
                 ' CSV.
-                If IsDBNull(myRS.Fields("Pfad").Value) = False And IsDBNull(myRS.Fields("Name").Value) = False Then
+                If IsDBNull(OBJpar_rs.Fields("Pfad").Value) = False And IsDBNull(OBJpar_rs.Fields("Name").Value) = False Then
 
                     ' With copying on, Pfad is relative to the project's Ablageordner and must start
                     ' with "\"; with copying off it holds the source folder.
-                    quell_path = IIf(ActProjParam.Dateien_kopieren, ActProjParam.Ablageordner, "") & myRS.Fields("Pfad").Value
-                    quell_file = myRS.Fields("Name").Value
+                    quell_path = IIf(ActProjParam.Dateien_kopieren, ActProjParam.Ablageordner, "") & OBJpar_rs.Fields("Pfad").Value
+                    quell_file = OBJpar_rs.Fields("Name").Value
 
                     If Dir(quell_path & "\" & quell_file, vbNormal) <> "" Then
                         ' Files are copied flat into the export folder by Name only. Equal names
@@ -327,15 +322,15 @@ Module Module2
                 line_txt = line_txt & ";"
                 'n 1
                 'Ablageregister: Ordnerstruktur beachten,Sondezeichen ?
-                If IsDBNull(myRS.Fields("Pfad").Value) = False Then
+                If IsDBNull(OBJpar_rs.Fields("Pfad").Value) = False Then
                     ' The prefix test is case-insensitive over the 12 characters "\07_BESTDOKU".
                     ' Other paths use Subkategorisierung_Name as the register.
-                    If UCase(Mid(myRS.Fields("Pfad").Value, 1, 12)) = "\07_BESTDOKU" Then
-                        line_txt = line_txt & Create_Register(myRS.Fields("Pfad").Value) & ";"
+                    If UCase(Mid(OBJpar_rs.Fields("Pfad").Value, 1, 12)) = "\07_BESTDOKU" Then
+                        line_txt = line_txt & Create_Register(OBJpar_rs.Fields("Pfad").Value) & ";"
                     Else
                         ' wenn Subkategorie ausgefüllt --> Subkategorie als Register 
-                        If IsDBNull(myRS.Fields("Subkategorisierung_Name").Value) = False Then
-                            line_txt = line_txt & myRS.Fields("Subkategorisierung_Name").Value & ";"
+                        If IsDBNull(OBJpar_rs.Fields("Subkategorisierung_Name").Value) = False Then
+                            line_txt = line_txt & OBJpar_rs.Fields("Subkategorisierung_Name").Value & ";"
                         Else
                             line_txt = line_txt & ";"
                         End If
@@ -345,80 +340,80 @@ Module Module2
                 End If
                 'n2
                 'Kategorisierung
-                If IsDBNull(myRS.Fields("Kategorisierung_Name").Value) = False Then
-                    line_txt = line_txt & Trim(myRS.Fields("Kategorisierung_Name").Value) & ";"
+                If IsDBNull(OBJpar_rs.Fields("Kategorisierung_Name").Value) = False Then
+                    line_txt = line_txt & Trim(OBJpar_rs.Fields("Kategorisierung_Name").Value) & ";"
                 Else
                     line_txt = line_txt & ";"
                 End If
                 'n3
                 'Dokumentname
-                If IsDBNull(myRS.Fields("Name").Value) = False Then
-                    line_txt = line_txt & Trim(myRS.Fields("Name").Value) & ";"
+                If IsDBNull(OBJpar_rs.Fields("Name").Value) = False Then
+                    line_txt = line_txt & Trim(OBJpar_rs.Fields("Name").Value) & ";"
                 Else
                     line_txt = line_txt & ";"
                 End If
                 'n4
                 'Dokumentart
-                If IsDBNull(myRS.Fields("Dokumentart").Value) = False Then
-                    line_txt = line_txt & Trim(myRS.Fields("Dokumentart").Value) & ";"
+                If IsDBNull(OBJpar_rs.Fields("Dokumentart").Value) = False Then
+                    line_txt = line_txt & Trim(OBJpar_rs.Fields("Dokumentart").Value) & ";"
                 Else
                     line_txt = line_txt & ";"
                 End If
                 'n5
                 'Stichwörter
-                If IsDBNull(myRS.Fields("Stichwoerter").Value) = False Then
-                    line_txt = line_txt & Trim(myRS.Fields("Stichwoerter").Value) & ";"
+                If IsDBNull(OBJpar_rs.Fields("Stichwoerter").Value) = False Then
+                    line_txt = line_txt & Trim(OBJpar_rs.Fields("Stichwoerter").Value) & ";"
                 Else
                     line_txt = line_txt & ";"
                 End If
                 'n6
                 'Objektname
-                If IsDBNull(myRS.Fields("Objekt_Name").Value) = False Then
-                    line_txt = line_txt & Trim(myRS.Fields("Objekt_Name").Value) & ";"
+                If IsDBNull(OBJpar_rs.Fields("Objekt_Name").Value) = False Then
+                    line_txt = line_txt & Trim(OBJpar_rs.Fields("Objekt_Name").Value) & ";"
                 Else
                     line_txt = line_txt & ";"
                 End If
                 'n7
                 'Objekttyp
-                If IsDBNull(myRS.Fields("Objekttyp_Name").Value) = False Then
-                    line_txt = line_txt & Trim(myRS.Fields("Objekttyp_Name").Value) & ";"
+                If IsDBNull(OBJpar_rs.Fields("Objekttyp_Name").Value) = False Then
+                    line_txt = line_txt & Trim(OBJpar_rs.Fields("Objekttyp_Name").Value) & ";"
                 Else
                     line_txt = line_txt & ";"
                 End If
                 'n8
                 'Objektdetail
-                If IsDBNull(myRS.Fields("Objektdetail_Name").Value) = False Then
-                    line_txt = line_txt & Trim(myRS.Fields("Objektdetail_Name").Value) & ";"
+                If IsDBNull(OBJpar_rs.Fields("Objektdetail_Name").Value) = False Then
+                    line_txt = line_txt & Trim(OBJpar_rs.Fields("Objektdetail_Name").Value) & ";"
                 Else
                     line_txt = line_txt & ";"
                 End If
                 'n9
                 'Strecke
-                If IsDBNull(myRS.Fields("Strecke").Value) = False Then
-                    line_txt = line_txt & Trim(myRS.Fields("Strecke").Value) & ";"
+                If IsDBNull(OBJpar_rs.Fields("Strecke").Value) = False Then
+                    line_txt = line_txt & Trim(OBJpar_rs.Fields("Strecke").Value) & ";"
                 Else
                     line_txt = line_txt & ";"
                 End If
                 'n10
                 'Richtung
-                If IsDBNull(myRS.Fields("Richtung").Value) = False Then
-                    line_txt = line_txt & Trim(myRS.Fields("Richtung").Value) & ";"
+                If IsDBNull(OBJpar_rs.Fields("Richtung").Value) = False Then
+                    line_txt = line_txt & Trim(OBJpar_rs.Fields("Richtung").Value) & ";"
                 Else
                     line_txt = line_txt & ";"
                 End If
                 'n11
                 'KM_von
-                If IsDBNull(myRS.Fields("KMvon").Value) = False Then
+                If IsDBNull(OBJpar_rs.Fields("KMvon").Value) = False Then
                     ' Kilometres always get three decimals, e.g. 12.5 becomes "12.500". Format
                     ' uses the current culture's decimal separator.
-                    line_txt = line_txt & Format(myRS.Fields("KMvon").Value, "0.000") & ";"
+                    line_txt = line_txt & Format(OBJpar_rs.Fields("KMvon").Value, "0.000") & ";"
                 Else
                     line_txt = line_txt & ";"
                 End If
                 'n12
                 'KM_bis
-                If IsDBNull(myRS.Fields("KMbis").Value) = False Then
-                    line_txt = line_txt & Format(myRS.Fields("KMbis").Value, "0.000") & ";"
+                If IsDBNull(OBJpar_rs.Fields("KMbis").Value) = False Then
+                    line_txt = line_txt & Format(OBJpar_rs.Fields("KMbis").Value, "0.000") & ";"
                 Else
                     line_txt = line_txt & ";"
                 End If
@@ -433,8 +428,8 @@ Module Module2
                 line_txt = line_txt & Trim(ActProjParam.Abteilung) & ";"
                 'n16
                 'Ersteller
-                If IsDBNull(myRS.Fields("Ersteller").Value) = False Then
-                    line_txt = line_txt & Trim(myRS.Fields("Ersteller").Value) & ";"
+                If IsDBNull(OBJpar_rs.Fields("Ersteller").Value) = False Then
+                    line_txt = line_txt & Trim(OBJpar_rs.Fields("Ersteller").Value) & ";"
                 Else
                     line_txt = line_txt & ";"
                 End If
@@ -443,15 +438,15 @@ Module Module2
                 line_txt = line_txt & Trim(ActProjParam.Bauprojektakte_GZ) & ";"
                 'n18
                 'Anlassdatum
-                If IsDBNull(myRS.Fields("Anlassdatum").Value) = False Then
-                    line_txt = line_txt & Trim(myRS.Fields("Anlassdatum").Value) & ";"
+                If IsDBNull(OBJpar_rs.Fields("Anlassdatum").Value) = False Then
+                    line_txt = line_txt & Trim(OBJpar_rs.Fields("Anlassdatum").Value) & ";"
                 Else
                     line_txt = line_txt & ";"
                 End If
                 'n19
                 'Nummer
-                If IsDBNull(myRS.Fields("Nummer").Value) = False Then
-                    line_txt = line_txt & Trim(myRS.Fields("Nummer").Value) & ";"
+                If IsDBNull(OBJpar_rs.Fields("Nummer").Value) = False Then
+                    line_txt = line_txt & Trim(OBJpar_rs.Fields("Nummer").Value) & ";"
                 Else
                     line_txt = line_txt & ";"
                 End If
@@ -469,8 +464,8 @@ Module Module2
                 line_txt = line_txt & ";"
                 'n24
                 'Status
-                If IsDBNull(myRS.Fields("Status").Value) = False Then
-                    line_txt = line_txt & Trim(myRS.Fields("Status").Value) & ";"
+                If IsDBNull(OBJpar_rs.Fields("Status").Value) = False Then
+                    line_txt = line_txt & Trim(OBJpar_rs.Fields("Status").Value) & ";"
                 Else
                     line_txt = line_txt & ";"
                 End If
@@ -486,8 +481,8 @@ Module Module2
                     End If
                 Next
                 If exist_flag = True Then
-                    If IsDBNull(myRS.Fields("Dokumentenklasse").Value) = False Then
-                        line_txt = line_txt & Trim(myRS.Fields("Dokumentenklasse").Value) & ";"
+                    If IsDBNull(OBJpar_rs.Fields("Dokumentenklasse").Value) = False Then
+                        line_txt = line_txt & Trim(OBJpar_rs.Fields("Dokumentenklasse").Value) & ";"
                     Else
                         ' Both a missing column and a null value fall back to "BauBestandsDok".
                         line_txt = line_txt & "BauBestandsDok" & ";"
@@ -497,49 +492,48 @@ Module Module2
                 End If
                 'n26
                 'Kategorisierung_DoxisID
-                If IsDBNull(myRS.Fields("Kategorisierung_DoxisID").Value) = False Then
-                    line_txt = line_txt & Trim(myRS.Fields("Kategorisierung_DoxisID").Value) & ";"
+                If IsDBNull(OBJpar_rs.Fields("Kategorisierung_DoxisID").Value) = False Then
+                    line_txt = line_txt & Trim(OBJpar_rs.Fields("Kategorisierung_DoxisID").Value) & ";"
                 Else
                     line_txt = line_txt & ";"
                 End If
                 'n27
                 'Dokumentart_DoxisID
-                If IsDBNull(myRS.Fields("Dokumentart_DoxisID").Value) = False Then
-                    line_txt = line_txt & Trim(myRS.Fields("Dokumentart_DoxisID").Value) & ";"
+                If IsDBNull(OBJpar_rs.Fields("Dokumentart_DoxisID").Value) = False Then
+                    line_txt = line_txt & Trim(OBJpar_rs.Fields("Dokumentart_DoxisID").Value) & ";"
                 Else
                     line_txt = line_txt & ";"
                 End If
                 'n28
                 'Objekt_DoxisID
-                If IsDBNull(myRS.Fields("Objekt_DoxisID").Value) = False Then
-                    line_txt = line_txt & Trim(myRS.Fields("Objekt_DoxisID").Value) & ";"
+                If IsDBNull(OBJpar_rs.Fields("Objekt_DoxisID").Value) = False Then
+                    line_txt = line_txt & Trim(OBJpar_rs.Fields("Objekt_DoxisID").Value) & ";"
                 Else
                     line_txt = line_txt & ";"
                 End If
                 'n29
                 'Objekttyp_DoxisID
-                If IsDBNull(myRS.Fields("Objekttyp_DoxisID").Value) = False Then
-                    line_txt = line_txt & Trim(myRS.Fields("Objekttyp_DoxisID").Value) & ";"
+                If IsDBNull(OBJpar_rs.Fields("Objekttyp_DoxisID").Value) = False Then
+                    line_txt = line_txt & Trim(OBJpar_rs.Fields("Objekttyp_DoxisID").Value) & ";"
                 Else
                     line_txt = line_txt & ";"
                 End If
                 'n30
                 'Objektdetail_DoxisID
-                If IsDBNull(myRS.Fields("Objektdetail_DoxisID").Value) = False Then
-                    line_txt = line_txt & Trim(myRS.Fields("Objektdetail_DoxisID").Value) & ";"
+                If IsDBNull(OBJpar_rs.Fields("Objektdetail_DoxisID").Value) = False Then
+                    line_txt = line_txt & Trim(OBJpar_rs.Fields("Objektdetail_DoxisID").Value) & ";"
                 Else
                     line_txt = line_txt & ";"
                 End If
                 'n31
                 'Strecke_DoxisID
-                If IsDBNull(myRS.Fields("Strecke_DoxisID").Value) = False Then
+                If IsDBNull(OBJpar_rs.Fields("Strecke_DoxisID").Value) = False Then
                     ' This is the last column, so no ";" follows it.
-                    line_txt = line_txt & Trim(myRS.Fields("Strecke_DoxisID").Value)
+                    line_txt = line_txt & Trim(OBJpar_rs.Fields("Strecke_DoxisID").Value)
                 Else
                     line_txt = line_txt
                 End If
                 PrintLine(fpos, line_txt)
-                myRS = Nothing
 ' The GoTo for a missing source file also lands here. The progress bar and cursor still advance,
 ' but that record gets no CSV row.
 Kopie_Zeile_2_Dat:
@@ -614,20 +608,18 @@ ErrorHandler:
         RS_pfad_param = New ADODB.Recordset
         RS_pfad_param.Open(pfad_param_sqlS, OBJpar_cn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         Do While RS_pfad_param.EOF = False
-            Dim myRS As Recordset
             Dim Loc_ObjektTyp_ID As String = ""
             Dim Loc_Name As String = ""
             Dim Loc_KName As String = ""
 
-            myRS = RS_pfad_param
-            If IsDBNull(myRS.Fields("RL035_Objekttyp_ID").Value) = False Then
-                Loc_ObjektTyp_ID = myRS.Fields("RL035_Objekttyp_ID").Value
+            If IsDBNull(RS_pfad_param.Fields("RL035_Objekttyp_ID").Value) = False Then
+                Loc_ObjektTyp_ID = RS_pfad_param.Fields("RL035_Objekttyp_ID").Value
             End If
-            If IsDBNull(myRS.Fields("NAME").Value) = False Then
-                Loc_Name = myRS.Fields("NAME").Value
+            If IsDBNull(RS_pfad_param.Fields("NAME").Value) = False Then
+                Loc_Name = RS_pfad_param.Fields("NAME").Value
             End If
-            If IsDBNull(myRS.Fields("KNAME").Value) = False Then
-                Loc_KName = myRS.Fields("KNAME").Value
+            If IsDBNull(RS_pfad_param.Fields("KNAME").Value) = False Then
+                Loc_KName = RS_pfad_param.Fields("KNAME").Value
             End If
 
             '*** DOXIS_profil ****
@@ -639,15 +631,13 @@ ErrorHandler:
             ' BAUM is read again in full for every OBJ_PARAM row. The work grows with objects
             ' times tree rows.
             Do While RS_doxis_path.EOF = False
-                Dim myRS_d As Recordset
                 Dim Loc_Profil_ID As String = ""
                 Dim Loc_Ordner As String = ""
-                myRS_d = RS_doxis_path
-                If IsDBNull(myRS_d.Fields("Profil_ID").Value) = False Then
-                    Loc_Profil_ID = myRS_d.Fields("Profil_ID").Value
+                If IsDBNull(RS_doxis_path.Fields("Profil_ID").Value) = False Then
+                    Loc_Profil_ID = RS_doxis_path.Fields("Profil_ID").Value
                 End If
-                If IsDBNull(myRS_d.Fields("Ordner").Value) = False Then
-                    Loc_Ordner = myRS_d.Fields("Ordner").Value
+                If IsDBNull(RS_doxis_path.Fields("Ordner").Value) = False Then
+                    Loc_Ordner = RS_doxis_path.Fields("Ordner").Value
                 End If
 
                 '*** Kategorisierung_profil ****
@@ -711,14 +701,10 @@ ErrorHandler:
 
                 End If
 
-                myRS_d = Nothing
                 RS_doxis_path.MoveNext()
             Loop
             RS_doxis_path.Close()
             RS_doxis_path = Nothing
-
-
-            myRS = Nothing
 
             RS_pfad_param.MoveNext()
         Loop
