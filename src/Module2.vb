@@ -1,5 +1,3 @@
-Imports ADODB
-
 Module Module2
 #Region "structs"
     Structure ObjectParameter
